@@ -15,6 +15,10 @@ Public Class Form4
         Dim DecNum As Int64
         Dim CheckDec As Int64
 
+        If Not My.Computer.FileSystem.FileExists("msgkey.txt") Then
+            MsgBox("Please create your Messaging Encryption Key first.")
+            Exit Sub
+        End If
         Total = My.Computer.FileSystem.ReadAllText("msgkey.txt", System.Text.Encoding.UTF8)
         TempTotal = Total
         KeyLen = Len(TempTotal)

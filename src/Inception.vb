@@ -38,6 +38,10 @@ Public Class Inception
             Case 0
                 InputName = InputBox("Input Filename")
                 OutputName = InputBox("Output Filename")
+                If OutputName = "" Or Not My.Computer.FileSystem.FileExists(InputName) Or Not My.Computer.FileSystem.FileExists("keyfile.txt") Then
+                    MsgBox("Please create your File Encryption Key, and give an existing Input Filename and an Output Filename.")
+                    Exit Select
+                End If
                 Total = My.Computer.FileSystem.ReadAllText("keyfile.txt", System.Text.Encoding.UTF8)
                 TempTotal = Total
                 KeyLen = Len(TempTotal)
@@ -65,7 +69,7 @@ Public Class Inception
                     PartMid = Mid(OutTotal, HalfLen + i, 1)
                     Oneline = Oneline + PartMid
 Finished:
-                Loop Until i = HalfLen
+                Loop Until i >= HalfLen
                 FirstReverse = StrReverse(Oneline)
                 Using writer As New StreamWriter("tempfile.out")
 
@@ -104,7 +108,7 @@ Finished:
                 End Using
                 Total = My.Computer.FileSystem.ReadAllText(OutputName)
                 My.Computer.FileSystem.DeleteFile("tempfile.out")
-                My.Computer.FileSystem.DeleteFile(InputName)
+                If String.Compare(Path.GetFullPath(InputName), Path.GetFullPath(OutputName), True) <> 0 Then My.Computer.FileSystem.DeleteFile(InputName)
                 MsgBox("Decryption is Completed. Your file " & OutputName & " is in this folder. Click the 'Read a Text File' button and paste into the filename box to read it now.")
                 Clipboard.SetText(OutputName)
 
@@ -156,6 +160,10 @@ Finished:
             Case 0
                 InputName = InputBox("Input Filename")
                 OutputName = InputBox("Output Filename")
+                If OutputName = "" Or Not My.Computer.FileSystem.FileExists(InputName) Or Not My.Computer.FileSystem.FileExists("keyfile.txt") Then
+                    MsgBox("Please create your File Encryption Key, and give an existing Input Filename and an Output Filename.")
+                    Exit Select
+                End If
                 Total = My.Computer.FileSystem.ReadAllText("keyfile.txt", System.Text.Encoding.UTF8)
                 TempTotal = Total
                 KeyLen = Len(TempTotal)
@@ -209,7 +217,7 @@ Finished:
                         PartMid = Mid(TempTotal, i, 1)
                         ColumnName = ColumnName + PartMid
                     End If
-                Loop While i <> TotalLen
+                Loop While i < TotalLen
                 OutTotal = FirstRev + ColumnName
 
 
@@ -262,6 +270,10 @@ Finished:
         Dim name = StrReverse("CP-EDREM")
         Loop1 = verify.CompareTo(name)
 
+        If Not My.Computer.FileSystem.FileExists("msgkey.txt") Then
+            MsgBox("Please create your Messaging Encryption Key first.")
+            Exit Sub
+        End If
         Total = My.Computer.FileSystem.ReadAllText("msgkey.txt", System.Text.Encoding.UTF8)
         TempTotal = Total
         KeyLen = Len(TempTotal)
@@ -271,6 +283,7 @@ Finished:
             KeyChecksum = KeyChecksum + DecNum
         Next
         Total = InputBox("Enter or Paste your message here. Maximum Length = 1024")
+        If Total = "" Then Exit Sub
         TotalLen = Len(Total)
         Checksum = 30
         FirstCheck = Checksum
@@ -327,6 +340,7 @@ Finished:
 
             Case 0
                 filedata = InputBox("Enter Your File Encryption Key. It can be any length you like, buy may only contain normal text, including spaces and punctuation.")
+                If filedata = "" Then Exit Select
                 Using writer As New StreamWriter("keyfile.txt")
                     writer.Write(filedata.ToString())
                 End Using
@@ -358,6 +372,7 @@ Finished:
         Dim result As Integer
         result = verify.CompareTo(name)
         filedata = InputBox("Enter Your Messaging Encryption Key. It can be any length you like, buy may only contain normal text, including spaces and punctuation.")
+        If filedata = "" Then Exit Sub
         Using MsgWriter As New StreamWriter("msgkey.txt")
             MsgWriter.Write(filedata.ToString())
         End Using

@@ -56,11 +56,17 @@ Public Class InceptionTests
     Public Sub CreateMessagingKeyWritesTheTypedKey()
         Click(Main, "Button8", "my key, 42!")
         Assert.That(File.ReadAllText("msgkey.txt"), [Is].EqualTo("my key, 42!"))
+        Click(Main, "Button8", "")
+        Assert.That(File.ReadAllText("msgkey.txt"), [Is].EqualTo("my key, 42!"), "a cancelled key keeps the old one")
     End Sub
 
     <Test>
     Public Sub TypedMessageLeavesCiphertextOnClipboard()
+        Click(Main, "Button1")
+        Assert.That(Dialogs, [Is].EqualTo({"Please create your Messaging Encryption Key first."}))
         File.WriteAllText("msgkey.txt", "key")
+        Click(Main, "Button1", "")
+        Assert.That(Directory.GetFiles("."), [Is].EquivalentTo({Path.Combine(".", "msgkey.txt")}), "a cancelled message")
         Click(Main, "Button1", "hello")
         Dim cipher = Clipboard.GetText()
         Assert.That(cipher, [Is].Not.Empty.And.Not.Contains("hello"))
@@ -85,6 +91,9 @@ Public Class InceptionTests
         reader.Controls("TextBox1").Text = "notes.txt"
         Click(reader, "Button1")
         Assert.That(reader.Controls("RichTextBox1").Text, Does.Contain("first line").And.Contains("second line"))
+        reader.Controls("TextBox1").Text = "missing.txt"
+        Click(reader, "Button1")
+        Assert.That(Dialogs, [Is].EqualTo({"File not found: missing.txt"}))
     End Sub
 
     <Test>
@@ -99,6 +108,9 @@ Public Class InceptionTests
     <Test>
     Public Sub EncryptedMessageDecryptsOnClick()
         Const message = "Meet me at 10:30, by the old Oak tree! (Bring 2 maps?)"
+        Click(Main, "Button4")
+        Assert.That(Dialogs, [Is].EqualTo({"Please create your Messaging Encryption Key first."}))
+        Opened("Form4").Close()
         Click(Main, "Button8", "Secret key #7")
         Click(Main, "Button1", message)
         Click(Main, "Button4")
