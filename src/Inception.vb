@@ -180,7 +180,7 @@ Finished:
                 Checksum = 30
                 FirstCheck = Checksum
 
-                Using widgetWriter As New StreamWriter("tempfile.txt")
+                Using TempWriter As New StreamWriter("tempfile.txt")
                     For i = 1 To TotalLen
                         DecNum = Asc(Mid(Total, i, 1))
                         If i > 1 Then
@@ -193,7 +193,7 @@ Finished:
                         If i <> TotalLen Then
                             ColEncode = Hex(CheckEnc) + Hex(FirstCheck) + ","
                         End If
-                        widgetWriter.Write(ColEncode.ToString())
+                        TempWriter.Write(ColEncode.ToString())
                     Next
                 End Using
                 Total = My.Computer.FileSystem.ReadAllText("tempfile.txt", System.Text.Encoding.UTF8)
@@ -288,7 +288,7 @@ Finished:
         Checksum = 30
         FirstCheck = Checksum
 
-        Using widgetWriter As New StreamWriter("tempfile.txt")
+        Using TempWriter As New StreamWriter("tempfile.txt")
             For i = 1 To TotalLen
                 DecNum = Asc(Mid(Total, i, 1))
                 If i > 1 Then
@@ -301,7 +301,7 @@ Finished:
                 If i <> TotalLen Then
                     ColEncode = Hex(CheckEnc) + Hex(FirstCheck) + ","
                 End If
-                widgetWriter.Write(ColEncode.ToString())
+                TempWriter.Write(ColEncode.ToString())
             Next
         End Using
 
