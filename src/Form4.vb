@@ -32,7 +32,7 @@ Public Class Form4
         FirstLine = String.Empty
         For i = 1 To TotalLen
             DecNum = Asc(Mid(Total, i, 1))
-            CheckDec = 159 - Val(DecNum)
+            CheckDec = 159 - DecNum
             If (DecNum < 32) Then CheckDec = DecNum
             FirstLine = FirstLine + Chr(CheckDec)
         Next

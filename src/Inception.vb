@@ -75,9 +75,9 @@ Finished:
 
                     For i = 1 To TotalLen
                         DecNum = Asc(Mid(FirstReverse, i, 1))
-                        CheckDec = 159 - Val(DecNum)
+                        CheckDec = 159 - DecNum
                         If (DecNum < 32) Then CheckDec = DecNum
-                        writer.Write(Chr(CheckDec).ToString())
+                        writer.Write(Chr(CheckDec))
                     Next
                 End Using
                 Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser("tempfile.out")
@@ -101,7 +101,7 @@ Finished:
                                 CheckDec = num - KeyChecksum - ALine - Checksum
                                 Checksum = CheckDec
                                 ColumnName = Chr(CheckDec)
-                                wri.Write(ColumnName.ToString())
+                                wri.Write(ColumnName)
                             Next
                         End Using
                     End While
@@ -193,7 +193,7 @@ Finished:
                         If i <> TotalLen Then
                             ColEncode = Hex(CheckEnc) + Hex(FirstCheck) + ","
                         End If
-                        TempWriter.Write(ColEncode.ToString())
+                        TempWriter.Write(ColEncode)
                     Next
                 End Using
                 Total = My.Computer.FileSystem.ReadAllText("tempfile.txt", System.Text.Encoding.UTF8)
@@ -224,9 +224,9 @@ Finished:
                 Using wri As New StreamWriter(OutputName)
                     For i = 1 To TotalLen
                         CheckEnc = Asc(Mid(OutTotal, i, 1))
-                        DecNum = 159 - Val(CheckEnc)
+                        DecNum = 159 - CheckEnc
                         If (CheckEnc < 32) Then DecNum = CheckEnc
-                        wri.Write(Chr(DecNum).ToString())
+                        wri.Write(Chr(DecNum))
                     Next
                 End Using
                 My.Computer.FileSystem.DeleteFile("tempfile.txt")
@@ -296,12 +296,12 @@ Finished:
                 End If
                 ALine = ALine + 1
                 CheckEnc = DecNum + ALine + KeyChecksum + Checksum
-                ColEncode = 0
+                ColEncode = ""
                 If i = TotalLen Then ColEncode = Hex(CheckEnc) + Hex(FirstCheck)
                 If i <> TotalLen Then
                     ColEncode = Hex(CheckEnc) + Hex(FirstCheck) + ","
                 End If
-                TempWriter.Write(ColEncode.ToString())
+                TempWriter.Write(ColEncode)
             Next
         End Using
 
@@ -311,9 +311,9 @@ Finished:
         Using wri As New StreamWriter("tempfile.out")
             For i = 1 To TotalLen
                 DecNum = Asc(Mid(FirstLine, i, 1))
-                CheckEnc = 159 - Val(DecNum)
+                CheckEnc = 159 - DecNum
                 If (DecNum < 32) Then CheckEnc = DecNum
-                wri.Write(Chr(CheckEnc).ToString())
+                wri.Write(Chr(CheckEnc))
             Next
         End Using
         Clipboard.Clear()
@@ -342,7 +342,7 @@ Finished:
                 filedata = InputBox("Enter Your File Encryption Key. It can be any length you like, buy may only contain normal text, including spaces and punctuation.")
                 If filedata = "" Then Exit Select
                 Using writer As New StreamWriter("keyfile.txt")
-                    writer.Write(filedata.ToString())
+                    writer.Write(filedata)
                 End Using
                 Exit Select
             Case Else
@@ -374,7 +374,7 @@ Finished:
         filedata = InputBox("Enter Your Messaging Encryption Key. It can be any length you like, buy may only contain normal text, including spaces and punctuation.")
         If filedata = "" Then Exit Sub
         Using MsgWriter As New StreamWriter("msgkey.txt")
-            MsgWriter.Write(filedata.ToString())
+            MsgWriter.Write(filedata)
         End Using
 
     End Sub
