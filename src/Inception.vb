@@ -143,7 +143,6 @@ Finished:
         Dim KeyLen As Int64
         Dim Loop1 As Int64
         Dim Loop2 As Integer
-        Dim StrX As String
         Dim PartLast As String
         Dim PartMid As String
         Dim NewPart As String
@@ -171,8 +170,7 @@ Finished:
 
 
                 For Loop1 = 1 To KeyLen
-                    StrX = Mid(TempTotal, Loop1, 1)
-                    DecNum = Asc(StrX)
+                    DecNum = Asc(Mid(TempTotal, Loop1, 1))
                     KeyChecksum = KeyChecksum + DecNum
                 Next
                 Total = My.Computer.FileSystem.ReadAllText(InputName, System.Text.Encoding.UTF8)
@@ -197,7 +195,6 @@ Finished:
                     Next
                 End Using
                 Total = My.Computer.FileSystem.ReadAllText("tempfile.txt", System.Text.Encoding.UTF8)
-                TotalLen = Len(Total)
                 FirstLine = StrReverse(Total)
                 TempTotal = FirstLine
                 TotalLen = Len(TempTotal)
